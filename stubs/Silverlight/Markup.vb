@@ -50,7 +50,7 @@ Namespace System.Windows.Markup
             Dim found As Type = Nothing
             If xmlns = Presentation Then
                 found = GetType(XamlReader).Assembly.GetExportedTypes().FirstOrDefault(
-                    Function(t) t.Name = element.Name.LocalName AndAlso t.Namespace.StartsWith("System.Windows"))
+                    Function(t) t.Name = element.Name.LocalName AndAlso If(t.Namespace, "").StartsWith("System.Windows"))
             ElseIf xmlns.StartsWith(ClrNamespace) Then
                 found = GetType(XamlReader).Assembly.GetType(xmlns.Substring(ClrNamespace.Length).Split(";"c)(0) & "." & element.Name.LocalName)
             End If
@@ -81,10 +81,10 @@ Namespace System.Windows.Markup
                 If prop IsNot Nothing AndAlso prop.CanWrite Then prop.SetValue(target, FromText(attribute.Value, prop.PropertyType))
             Next
 
-            Dim frameworkElement = TryCast(target, FrameworkElement)
-            If frameworkElement IsNot Nothing Then
-                frameworkElement.NameScope = scope
-                If frameworkElement.Name IsNot Nothing Then scope(frameworkElement.Name) = frameworkElement
+            Dim named = TryCast(target, FrameworkElement)
+            If named IsNot Nothing Then
+                named.NameScope = scope
+                If named.Name IsNot Nothing Then scope(named.Name) = named
             End If
 
             For Each child In element.Elements()
