@@ -122,8 +122,8 @@ Public Module Host
     ''' </summary>
     Private Function ShapesIn(ByVal element As Object) As IEnumerable(Of Shape)
         If TypeOf element Is Shape Then Return {CType(element, Shape)}
-        Dim content = element.GetType().GetCustomAttribute(Of ContentPropertyAttribute)(True)
-        Dim value = If(content Is Nothing, Nothing, element.GetType().GetProperty(content.Name).GetValue(element))
+        Dim content = XamlReader.ContentProperty(element.GetType())
+        Dim value = If(content Is Nothing, Nothing, content.GetValue(element))
         If value Is Nothing Then Return {}
         Return If(TryCast(value, IEnumerable), {value}).Cast(Of Object)().SelectMany(AddressOf ShapesIn)
     End Function

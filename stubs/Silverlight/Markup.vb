@@ -97,12 +97,20 @@ Namespace System.Windows.Markup
                         Assign(target, prop, Create(value, component, scope))
                     Next
                 Else
-                    Dim content = type.GetCustomAttribute(Of ContentPropertyAttribute)(True)
+                    Dim content = ContentProperty(type)
                     If content Is Nothing Then Throw New InvalidOperationException(type.Name & " takes no content.")
-                    Assign(target, type.GetProperty(content.Name), Create(child, component, scope))
+                    Assign(target, content, Create(child, component, scope))
                 End If
             Next
         End Sub
+
+        ''' <summary>
+        ''' The property that the type's child elements go into, or Nothing.
+        ''' </summary>
+        Friend Shared Function ContentProperty(ByVal type As Type) As PropertyInfo
+            Dim content = type.GetCustomAttribute(Of ContentPropertyAttribute)(True)
+            Return If(content Is Nothing, Nothing, type.GetProperty(content.Name))
+        End Function
 
         ''' <summary>
         ''' Adds the value to a collection property, or sets the property to it.
