@@ -111,10 +111,9 @@ Partial Public Class MainPage
             ' uppercase A-F to match. First() throws if a Canvas has no Path.
             Dim selectResults2 = From c In doc2.Elements(ns + "Canvas") _
                                     Where Microsoft.VisualBasic.Right(c.Elements(ns + "Path").First().@Fill, 6).Equals(myColor) _
-                                    Select c.Parent.Attribute(ns2 + "Name")
+                                    Select c.Parent.Attribute(ns2 + "Name") Distinct
 
-            ' One name is yielded per matching Canvas, so a drawing with several matching canvases
-            ' is listed that many times.
+            ' Distinct keeps one name per drawing, however many of its canvases match.
             For Each s As XAttribute In selectResults2
                 Dim myName As String = s.Value
                 ' flowerName holds 51 names; more matches throw. Its index lines up with ListBox1
@@ -129,9 +128,6 @@ Partial Public Class MainPage
                 Next
             Next
         Next
-        ' After one white or black search, allno falls back to 0, so clicking search again uses
-        ' the hue palette in colorArea instead.
-        allno = 0
     End Sub
 
     Private Sub Slider1_ValueChanged(sender As System.Object, e As System.Windows.RoutedPropertyChangedEventArgs(Of System.Double))
@@ -325,7 +321,7 @@ Partial Public Class MainPage
                                         Microsoft.VisualBasic.Right(c.Elements(ns + "Path").First().@Fill, 6).Equals(colorArea(9)) OrElse _
                                         Microsoft.VisualBasic.Right(c.Elements(ns + "Path").First().@Fill, 6).Equals(colorArea(10)) OrElse _
                                         Microsoft.VisualBasic.Right(c.Elements(ns + "Path").First().@Fill, 6).Equals(colorArea(11)) _
-                                        Select c.Parent.Attribute(ns2 + "Name")
+                                        Select c.Parent.Attribute(ns2 + "Name") Distinct
                     For Each s As XAttribute In selectResults2
                         Dim myName As String = s.Value
                         flowerName(i) = myName

@@ -70,6 +70,7 @@ Public Class FlowerSearchTests
         Assert.All(Palette, Sub(name) Assert.Equal(colour, ColourOf(page.FindName(name))))
         AssertResultsHidden(page)
         Assert.Equal({colour}, Search(page))
+        Assert.Equal({colour}, Search(page))
     End Sub
 
     <Fact>
@@ -119,14 +120,6 @@ Public Class FlowerSearchTests
     <Fact>
     Public Sub SearchBeforeTheSliderMovesFindsNothing()
         Assert.Empty(Search(Open()))
-    End Sub
-
-    <Fact>
-    Public Sub AfterAWhiteSearchTheNextSearchUsesTheHuesOfTheResetSlider()
-        Dim page = Slide(Open(), 60)
-        Host.Click(page, "white")
-        Assert.Equal({"#FFFFFFFF"}, Search(page))
-        Assert.Equal({"#FFFF0000"}, Search(page))
     End Sub
 
     <Fact>

@@ -174,10 +174,9 @@ Partial Public Class MainPage
 
             XMLcanvas = XElement.Load("XML/" & XMLinfo.Value)
 
-            ' Every Canvas in the file must carry x:Name, because .Value is read without a null
-            ' check.
+            ' A Canvas without x:Name gives Nothing here, which is not "keyColor".
             keyColorCanvasQuery = From XEl In XMLcanvas.Descendants(ns + "Canvas")
-                                  Where XEl.Attribute(ns2 + "Name").Value.Equals("keyColor")
+                                  Where "keyColor".Equals(XEl.Attribute(ns2 + "Name")?.Value)
                                   Select XEl
 
             ' Only the last six characters of Color are compared, so alpha is ignored ("#80FF0000"

@@ -10,6 +10,18 @@ Public Class FrameSearchTests
     End Function
 
     ''' <summary>
+    ''' A copy of the shipped fileList.xml and XML/ with one text replaced in every file.
+    ''' </summary>
+    Private Shared Function Laid(ByVal oldText As String, ByVal newText As String) As String
+        Dim folder = Directory.CreateTempSubdirectory().FullName
+        Directory.CreateDirectory(Path.Combine(folder, "XML"))
+        For Each source In Directory.GetFiles(AppContext.BaseDirectory, "*.xml", SearchOption.AllDirectories)
+            IO.File.WriteAllText(Path.Combine(folder, Path.GetRelativePath(AppContext.BaseDirectory, source)), IO.File.ReadAllText(source).Replace(oldText, newText))
+        Next
+        Return folder
+    End Function
+
+    ''' <summary>
     ''' Clicks the swatch and returns the names of the listed designs.
     ''' </summary>
     Private Shared Function Click(ByVal page As FrameworkElement, ByVal swatch As String) As String()
@@ -35,12 +47,12 @@ Public Class FrameSearchTests
 
     <Fact>
     Public Sub TheAlphaByteOfAStopIsIgnored()
-        Dim folder = Directory.CreateTempSubdirectory().FullName
-        Directory.CreateDirectory(Path.Combine(folder, "XML"))
-        For Each source In Directory.GetFiles(AppContext.BaseDirectory, "*.xml", SearchOption.AllDirectories)
-            IO.File.WriteAllText(Path.Combine(folder, Path.GetRelativePath(AppContext.BaseDirectory, source)), IO.File.ReadAllText(source).Replace("#FFFF0000", "#80FF0000"))
-        Next
-        Assert.Equal({"frame01", "frame02"}, Click(Open(folder), "red"))
+        Assert.Equal({"frame01", "frame02"}, Click(Open(Laid("#FFFF0000", "#80FF0000")), "red"))
+    End Sub
+
+    <Fact>
+    Public Sub ACanvasWithoutANameIsNoKeyColor()
+        Assert.Equal({"frame01", "frame02"}, Click(Open(Laid("<Canvas x:Name=""wheels"">", "<Canvas>")), "red"))
     End Sub
 
 End Class

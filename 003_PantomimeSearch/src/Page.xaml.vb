@@ -160,11 +160,10 @@ Partial Public Class Page
             Dim d = XElement.Load(c.Value)
             ' Right(..., 6) keeps the last six characters, so a #AARRGGBB fill is compared without
             ' its # and alpha. First throws if a Canvas has no Path. Every matching Canvas yields
-            ' its parent's name, so a file with several matching canvases adds its name and cards
-            ' more than once.
+            ' its parent's name; Distinct keeps it once, however many canvases match.
             Dim aa = From cv In d.Elements(ns + "Canvas").Where( _
                         Function(fill) Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(myColor)) _
-                     Select cv.Parent.Attribute(ns2 + "Name")
+                     Select cv.Parent.Attribute(ns2 + "Name") Distinct
             For Each u In aa
                 Dim f As String = u.Value
                 flowerName(nCount) = f
@@ -180,10 +179,6 @@ Partial Public Class Page
                 Next
             Next
         Next
-
-        ' Drops back to hue mode, so another search click without a new white or black pick
-        ' searches colorArea instead.
-        allno = 0
     End Sub
 
     Private Sub Slider1_ValueChanged(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
@@ -372,8 +367,7 @@ Partial Public Class Page
         'ページに戻った時に一回リセットされる
         Me.ListBox1.Items.Clear()
 
-        ' allno is set by the white, black and slider handlers; white_black_Flower_Search resets
-        ' it to 0.
+        ' allno is set by the white, black and slider handlers.
         Select Case allno
             Case 1      '白が選択された
                 white_black_Flower_Search("FFFFFF")
@@ -406,7 +400,7 @@ Partial Public Class Page
                                     OrElse Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(9)) _
                                     OrElse Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(10)) _
                                     OrElse Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(11))) _
-                             Select cv.Parent.Attribute(ns2 + "Name")
+                             Select cv.Parent.Attribute(ns2 + "Name") Distinct
                     For Each u In aa
                         Dim f As String = u.Value
                         flowerName(nCount) = f
