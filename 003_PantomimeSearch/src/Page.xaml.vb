@@ -183,12 +183,12 @@ Partial Public Class Page
 
     Private Sub Slider1_ValueChanged(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
         Dim i As Integer
-        Dim i1 As Integer
-        Dim i2 As Integer
-        Dim i3 As Integer
-        Dim i4 As Integer
-        Dim i5 As Integer
-        Dim i6 As Integer
+        Dim rLow As Integer
+        Dim rHigh As Integer
+        Dim gLow As Integer
+        Dim gHigh As Integer
+        Dim bLow As Integer
+        Dim bHigh As Integer
         Dim h As Integer        'カラーコード計算用
         Dim h2 As Integer       'スライダーの位置を取得
         Dim r As Integer
@@ -224,65 +224,65 @@ Partial Public Class Page
         h = h2 - 5
         For i = 1 To 11
             ' The branch is chosen by h2, not h, so all eleven hues use the same formulas even
-            ' where h crosses a multiple of 60. If h2 is outside 0 to 360, no branch runs and b,
-            ' g, r keep their previous values.
+            ' where h crosses a multiple of 60. If h2 is outside 0 to 360, no branch runs and r,
+            ' g, b keep their previous values.
             If 0 <= h2 And h2 <= 60 Then
-                ' Worked example, h2 = 0, first pass h = -5: b = 510 - CInt(-21.25) = 531, g = 510
-                ' - CInt(531.25) = -21, r = 510 - CInt(488.75) = 21. These are clamped below to
+                ' Worked example, h2 = 0, first pass h = -5: r = 510 - CInt(-21.25) = 531, g = 510
+                ' - CInt(531.25) = -21, b = 510 - CInt(488.75) = 21. These are clamped below to
                 ' 255, 0 and 21.
-                b = 510 - CInt(255 * h / 60)
+                r = 510 - CInt(255 * h / 60)
                 g = 510 - CInt(255 * (120 - h) / 60)
-                r = 510 - CInt(255 * (120 + h) / 60)
+                b = 510 - CInt(255 * (120 + h) / 60)
             ElseIf 60 < h2 And h2 <= 120 Then
-                b = 510 - CInt(255 * h / 60)
+                r = 510 - CInt(255 * h / 60)
                 g = 510 - CInt(255 * (120 - h) / 60)
-                r = 510 - CInt(255 * (240 - h) / 60)
+                b = 510 - CInt(255 * (240 - h) / 60)
             ElseIf 120 < h2 And h2 <= 180 Then
-                b = 510 - CInt(255 * h / 60)
+                r = 510 - CInt(255 * h / 60)
                 g = 510 - CInt(255 * -(120 - h) / 60)
-                r = 510 - CInt(255 * (240 - h) / 60)
+                b = 510 - CInt(255 * (240 - h) / 60)
             ElseIf 180 < h2 And h2 <= 240 Then
-                b = 510 - CInt(255 * (360 - h) / 60)
+                r = 510 - CInt(255 * (360 - h) / 60)
                 g = 510 - CInt(255 * -(120 - h) / 60)
-                r = 510 - CInt(255 * (240 - h) / 60)
+                b = 510 - CInt(255 * (240 - h) / 60)
             ElseIf 240 < h2 And h2 <= 300 Then
-                b = 510 - CInt(255 * (360 - h) / 60)
+                r = 510 - CInt(255 * (360 - h) / 60)
                 g = 510 - CInt(255 * -(120 - h) / 60)
-                r = 510 - CInt(255 * (h - 240) / 60)
+                b = 510 - CInt(255 * (h - 240) / 60)
             ElseIf 300 < h2 And h2 <= 360 Then
-                b = 510 - CInt(255 * (360 - h) / 60)
+                r = 510 - CInt(255 * (360 - h) / 60)
                 g = 510 - CInt(255 * (480 - h) / 60)
-                r = 510 - CInt(255 * (h - 240) / 60)
+                b = 510 - CInt(255 * (h - 240) / 60)
             End If
             ' Clamping to 0..255 is required before the Byte conversions below, which would
             ' overflow otherwise.
-            If b > 255 Then
-                b = 255
-            ElseIf b < 0 Then
-                b = 0
+            If r > 255 Then
+                r = 255
+            ElseIf r < 0 Then
+                r = 0
             End If
             If g > 255 Then
                 g = 255
             ElseIf g < 0 Then
                 g = 0
             End If
-            If r > 255 Then
-                r = 255
-            ElseIf r < 0 Then
-                r = 0
+            If b > 255 Then
+                b = 255
+            ElseIf b < 0 Then
+                b = 0
             End If
 
             ' Splits each channel into two hex digits, e.g. 21 gives 1 and 5, 255 gives 15 and 15.
-            i2 = CInt(Int(b / 16))
-            i1 = b - (i2 * 16)
-            i4 = CInt(Int(g / 16))
-            i3 = g - (i4 * 16)
-            i6 = CInt(Int(r / 16))
-            i5 = r - (i6 * 16)
+            rHigh = Int(r / 16)
+            rLow = r - (rHigh * 16)
+            gHigh = Int(g / 16)
+            gLow = g - (gHigh * 16)
+            bHigh = Int(b / 16)
+            bLow = b - (bHigh * 16)
             ' Digits are comma-separated so that Replace turns only a whole 10..15 into a letter.
             ' 21 gives "1,5", which becomes "15" once the commas go, while 255 gives "15,15" and
-            ' then "FF". The order b, g, r here must match the channel order of the brush below.
-            Me.myValue_16 = CStr(i2) & "," & CStr(i1) & "," & CStr(i4) & "," & CStr(i3) & "," & CStr(i6) & "," & CStr(i5)
+            ' then "FF".
+            Me.myValue_16 = rHigh & "," & rLow & "," & gHigh & "," & gLow & "," & bHigh & "," & bLow
             myValue_16 = Replace(myValue_16, "10", "A")
             myValue_16 = Replace(myValue_16, "11", "B")
             myValue_16 = Replace(myValue_16, "12", "C")
@@ -292,14 +292,12 @@ Partial Public Class Page
             myValue_16 = Replace(myValue_16, ",", "")
             colorArea(i) = myValue_16
 
-            ' The value in b becomes the first (red) channel of the brush and r the last, the same
-            ' order as the hex code. That keeps the colour shown equal to the colour searched for.
             Dim r_in8(11) As Byte
-            r_in8(i) = CType(b, Byte)
+            r_in8(i) = r
             Dim g_in8(11) As Byte
-            g_in8(i) = CType(g, Byte)
+            g_in8(i) = g
             Dim b_in8(11) As Byte
-            b_in8(i) = CType(r, Byte)
+            b_in8(i) = b
 
             ' Only the first and last hues also colour miniFlower1 and miniFlower2.
             If i = 1 Then
