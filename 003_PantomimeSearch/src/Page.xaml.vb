@@ -73,21 +73,21 @@ Partial Public Class Page
         Me.keyFlower9.Visibility = System.Windows.Visibility.Visible
         Me.keyFlower10.Visibility = System.Windows.Visibility.Visible
         Me.keyFlower11.Visibility = System.Windows.Visibility.Visible
-        Dim aaa As New System.Windows.Media.SolidColorBrush()
-        aaa.Color = Color.FromArgb(255, 255, 255, 255)
-        Me.keyFlower1.Background = aaa
-        Me.keyFlower2.Background = aaa
-        Me.keyFlower3.Background = aaa
-        Me.keyFlower4.Background = aaa
-        Me.keyFlower5.Background = aaa
-        Me.keyFlower6.Background = aaa
-        Me.keyFlower7.Background = aaa
-        Me.keyFlower8.Background = aaa
-        Me.keyFlower9.Background = aaa
-        Me.keyFlower10.Background = aaa
-        Me.keyFlower11.Background = aaa
-        Me.miniFlower1.Fill = aaa
-        Me.miniFlower2.Fill = aaa
+        Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+        myColorBrush.Color = Color.FromArgb(255, 255, 255, 255)
+        Me.keyFlower1.Background = myColorBrush
+        Me.keyFlower2.Background = myColorBrush
+        Me.keyFlower3.Background = myColorBrush
+        Me.keyFlower4.Background = myColorBrush
+        Me.keyFlower5.Background = myColorBrush
+        Me.keyFlower6.Background = myColorBrush
+        Me.keyFlower7.Background = myColorBrush
+        Me.keyFlower8.Background = myColorBrush
+        Me.keyFlower9.Background = myColorBrush
+        Me.keyFlower10.Background = myColorBrush
+        Me.keyFlower11.Background = myColorBrush
+        Me.miniFlower1.Fill = myColorBrush
+        Me.miniFlower2.Fill = myColorBrush
 
         'ページをクリックしたjことを通知
         allno = 1
@@ -119,21 +119,21 @@ Partial Public Class Page
         Me.keyFlower9.Visibility = System.Windows.Visibility.Visible
         Me.keyFlower10.Visibility = System.Windows.Visibility.Visible
         Me.keyFlower11.Visibility = System.Windows.Visibility.Visible
-        Dim aaa As New System.Windows.Media.SolidColorBrush()
-        aaa.Color = Color.FromArgb(255, 0, 0, 0)
-        Me.keyFlower1.Background = aaa
-        Me.keyFlower2.Background = aaa
-        Me.keyFlower3.Background = aaa
-        Me.keyFlower4.Background = aaa
-        Me.keyFlower5.Background = aaa
-        Me.keyFlower6.Background = aaa
-        Me.keyFlower7.Background = aaa
-        Me.keyFlower8.Background = aaa
-        Me.keyFlower9.Background = aaa
-        Me.keyFlower10.Background = aaa
-        Me.keyFlower11.Background = aaa
-        Me.miniFlower1.Fill = aaa
-        Me.miniFlower2.Fill = aaa
+        Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+        myColorBrush.Color = Color.FromArgb(255, 0, 0, 0)
+        Me.keyFlower1.Background = myColorBrush
+        Me.keyFlower2.Background = myColorBrush
+        Me.keyFlower3.Background = myColorBrush
+        Me.keyFlower4.Background = myColorBrush
+        Me.keyFlower5.Background = myColorBrush
+        Me.keyFlower6.Background = myColorBrush
+        Me.keyFlower7.Background = myColorBrush
+        Me.keyFlower8.Background = myColorBrush
+        Me.keyFlower9.Background = myColorBrush
+        Me.keyFlower10.Background = myColorBrush
+        Me.keyFlower11.Background = myColorBrush
+        Me.miniFlower1.Fill = myColorBrush
+        Me.miniFlower2.Fill = myColorBrush
 
         'ページをクリックしたjことを通知
         allno = 2
@@ -301,51 +301,51 @@ Partial Public Class Page
 
             ' Only the first and last hues also colour miniFlower1 and miniFlower2.
             If i = 1 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(1), g_in8(1), b_in8(1))
-                Me.keyFlower1.Background = z
-                Me.miniFlower1.Fill = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(1), g_in8(1), b_in8(1))
+                Me.keyFlower1.Background = myColorBrush
+                Me.miniFlower1.Fill = myColorBrush
             ElseIf i = 2 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(2), g_in8(2), b_in8(2))
-                Me.keyFlower2.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(2), g_in8(2), b_in8(2))
+                Me.keyFlower2.Background = myColorBrush
             ElseIf i = 3 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(3), g_in8(3), b_in8(3))
-                Me.keyFlower3.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(3), g_in8(3), b_in8(3))
+                Me.keyFlower3.Background = myColorBrush
             ElseIf i = 4 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(4), g_in8(4), b_in8(4))
-                Me.keyFlower4.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(4), g_in8(4), b_in8(4))
+                Me.keyFlower4.Background = myColorBrush
             ElseIf i = 5 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(5), g_in8(5), b_in8(5))
-                Me.keyFlower5.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(5), g_in8(5), b_in8(5))
+                Me.keyFlower5.Background = myColorBrush
             ElseIf i = 6 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(6), g_in8(6), b_in8(6))
-                Me.keyFlower6.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(6), g_in8(6), b_in8(6))
+                Me.keyFlower6.Background = myColorBrush
             ElseIf i = 7 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(7), g_in8(7), b_in8(7))
-                Me.keyFlower7.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(7), g_in8(7), b_in8(7))
+                Me.keyFlower7.Background = myColorBrush
             ElseIf i = 8 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(8), g_in8(8), b_in8(8))
-                Me.keyFlower8.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(8), g_in8(8), b_in8(8))
+                Me.keyFlower8.Background = myColorBrush
             ElseIf i = 9 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(9), g_in8(9), b_in8(9))
-                Me.keyFlower9.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(9), g_in8(9), b_in8(9))
+                Me.keyFlower9.Background = myColorBrush
             ElseIf i = 10 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(10), g_in8(10), b_in8(10))
-                Me.keyFlower10.Background = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(10), g_in8(10), b_in8(10))
+                Me.keyFlower10.Background = myColorBrush
             ElseIf i = 11 Then
-                Dim z As New System.Windows.Media.SolidColorBrush()
-                z.Color = Color.FromArgb(255, r_in8(11), g_in8(11), b_in8(11))
-                Me.keyFlower11.Background = z
-                Me.miniFlower2.Fill = z
+                Dim myColorBrush As New System.Windows.Media.SolidColorBrush()
+                myColorBrush.Color = Color.FromArgb(255, r_in8(11), g_in8(11), b_in8(11))
+                Me.keyFlower11.Background = myColorBrush
+                Me.miniFlower2.Fill = myColorBrush
             End If
 
             h = h + 1
