@@ -154,9 +154,9 @@ Partial Public Class MainPage
         Dim colorQuery As IEnumerable(Of XElement)
         Dim XMLcanvas As XElement
         Dim keyColorCanvasQuery As IEnumerable(Of XElement)
-        Dim xmlOK As XDocument
+        Dim designDocument As XDocument
         Dim gradientStopAttributeList As IEnumerable(Of XAttribute)
-        Dim XColorFirst As XElement
+        Dim designRoot As XElement
         Dim filenameStringTypeXAttribute As XAttribute
 
         ' Clearing first makes each click replace the previous results instead of adding to them.
@@ -184,9 +184,9 @@ Partial Public Class MainPage
             ' Each hit yields the x:Name of the parent of its nearest enclosing Canvas; Distinct
             ' drops repeats of that same attribute, so a design is listed once even when several
             ' stops match.
-            gradientStopAttributeList = From XElFrameInfoFirst In keyColorCanvasQuery.Descendants(ns + "GradientStop")
-                                        Where Right(XElFrameInfoFirst.@Color, 6).Equals(frameColor)
-                                        Select XElFrameInfoFirst.Ancestors(ns + "Canvas")(0).Parent.Attribute(ns2 + "Name")
+            gradientStopAttributeList = From gradientStop In keyColorCanvasQuery.Descendants(ns + "GradientStop")
+                                        Where Right(gradientStop.@Color, 6).Equals(frameColor)
+                                        Select gradientStop.Ancestors(ns + "Canvas")(0).Parent.Attribute(ns2 + "Name")
                                         Distinct
 
             For Each filenameStringTypeXAttribute In gradientStopAttributeList
@@ -195,13 +195,13 @@ Partial Public Class MainPage
 
                 ' The x:Name is the design file's base name, e.g. "frame01" loads
                 ' "XML/frame01.xml".
-                xmlOK = XDocument.Load("XML/" & filenameString & ".xml")
+                designDocument = XDocument.Load("XML/" & filenameString & ".xml")
 
                 ' Elements() of an XDocument yields only the root element, so each design file
                 ' adds exactly one list item.
-                For Each XColorFirst In xmlOK.Elements()
+                For Each designRoot In designDocument.Elements()
 
-                    Dim xamlString As String = XColorFirst.ToString()
+                    Dim xamlString As String = designRoot.ToString()
 
                     ListBox1.Items.Add(CType(XamlReader.Load(xamlString), UIElement))
 
