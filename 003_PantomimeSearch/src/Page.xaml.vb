@@ -161,17 +161,17 @@ Partial Public Class Page
             ' Right(..., 6) keeps the last six characters, so a #AARRGGBB fill is compared without
             ' its # and alpha. First throws if a Canvas has no Path. Every matching Canvas yields
             ' its parent's name; Distinct keeps it once, however many canvases match.
-            Dim aa = From cv In d.Elements(ns + "Canvas").Where( _
+            Dim matchedNames = From cv In d.Elements(ns + "Canvas").Where( _
                         Function(fill) Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(myColor)) _
                      Select cv.Parent.Attribute(ns2 + "Name") Distinct
-            For Each u In aa
+            For Each u In matchedNames
                 Dim f As String = u.Value
                 flowerName(nCount) = f
                 nCount = nCount + 1
                 ' The cards come from XML/<name>.xml, not from the file loaded above. Each child
                 ' element must load as a UIElement or the cast fails.
-                Dim myValue = XElement.Load("XML/" + f + ".xml")
-                For Each xml2 In myValue.Elements()
+                Dim cards = XElement.Load("XML/" + f + ".xml")
+                For Each xml2 In cards.Elements()
                     'XMLを文字列化
                     Dim xmlstr As String
                     xmlstr = xml2.ToString
@@ -386,7 +386,7 @@ Partial Public Class Page
                     Dim d = XElement.Load(c.Value)
                     ' Matches any of the eleven slider hues. The same case-sensitive rules as in
                     ' white_black_Flower_Search apply.
-                    Dim aa = From cv In d.Elements(ns + "Canvas").Where( _
+                    Dim matchedNames = From cv In d.Elements(ns + "Canvas").Where( _
                                 Function(fill) Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(1)) _
                                     OrElse Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(2)) _
                                     OrElse Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(3)) _
@@ -399,12 +399,12 @@ Partial Public Class Page
                                     OrElse Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(10)) _
                                     OrElse Right(fill.Elements(ns + "Path").First.@Fill, 6).Equals(colorArea(11))) _
                              Select cv.Parent.Attribute(ns2 + "Name") Distinct
-                    For Each u In aa
+                    For Each u In matchedNames
                         Dim f As String = u.Value
                         flowerName(nCount) = f
                         nCount = nCount + 1
-                        Dim myValue = XElement.Load("XML/" + f + ".xml")
-                        For Each xml2 In myValue.Elements()
+                        Dim cards = XElement.Load("XML/" + f + ".xml")
+                        For Each xml2 In cards.Elements()
                             'XMLを文字列化
                             Dim xmlstr As String
                             xmlstr = xml2.ToString
@@ -430,8 +430,8 @@ Partial Public Class Page
         Try
             ' Element(...).Value throws if a flower lacks flowerName, nation, imagePhoto or
             ' explain. The Catch then leaves the grid empty instead of partial.
-            For Each Element In flowers_LINQtoXML2
-                myFlower.Add(New myFlowerInfo With {.flowerName = Element.Element("flowerName").Value, .nation = Element.Element("nation").Value, .imagePhoto = "PNG/" + Element.Element("imagePhoto").Value, .explain = Element.Element("explain").Value})
+            For Each flower In flowers_LINQtoXML2
+                myFlower.Add(New myFlowerInfo With {.flowerName = flower.Element("flowerName").Value, .nation = flower.Element("nation").Value, .imagePhoto = "PNG/" + flower.Element("imagePhoto").Value, .explain = flower.Element("explain").Value})
             Next
 
             '仮の表とリストボックスを関連付ける
